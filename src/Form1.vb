@@ -2,8 +2,8 @@ Option Explicit On
 
 Public Class Form1
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' Only the trimmed length is checked. Vindecode reads TextBox1.Text as typed, so its
-        ' character positions count from the first character entered, spaces included.
+        ' Only the trimmed length is checked. Vindecode reads the same trimmed text, so its
+        ' character positions count from the first character that is not a space.
         If TextBox1.Text.Trim.Length = 17 Then
             Dim s As String = TextBox1.Text.Substring(0, 11)
             Dim byt As Byte()
@@ -28,7 +28,7 @@ Public Class Form1
     ''' has at least 10 characters, or Substring throws ArgumentOutOfRangeException.
     ''' </summary>
     Private Sub Vindecode()
-        Dim VIN As String = TextBox1.Text
+        Dim VIN As String = TextBox1.Text.Trim
         Dim Type As String = VIN.Substring(3, 2)
         Dim list As String = VIN.Substring(5, 1)
         Dim eng As String = VIN.Substring(7, 1)
