@@ -5,7 +5,7 @@ Public Class Form1
         ' Only the trimmed length is checked. Vindecode reads the same trimmed text, so its
         ' character positions count from the first character that is not a space.
         If TextBox1.Text.Trim.Length = 17 Then
-            Dim s As String = TextBox1.Text.Substring(0, 11)
+            Dim s As String = TextBox1.Text.Trim.Substring(0, 11)
             Dim byt As Byte()
             Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder
             byt = System.Text.Encoding.ASCII.GetBytes(s)
