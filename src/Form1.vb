@@ -30,7 +30,7 @@ Public Class Form1
     Private Sub Vindecode()
         Dim VIN As String = TextBox1.Text.Trim
         Dim Type As String = VIN.Substring(3, 2)
-        Dim list As String = VIN.Substring(5, 1)
+        Dim wheelCode As String = VIN.Substring(5, 1)
         Dim eng As String = VIN.Substring(7, 1)
         Dim trans As String = VIN.Substring(8, 1)
         Dim Year As String = VIN.Substring(9, 1)
@@ -63,7 +63,7 @@ Public Class Form1
         End Select
         ' One code stands for different wheelbases on different models. Every candidate is listed,
         ' one per line, and none is chosen by Model.
-        Select Case list
+        Select Case wheelCode
             Case "A"
                 wheel = "Series III 88″" & vbCrLf & "Defender 90″ extra heavy duty" & vbCrLf & "Range Rover Classic 100″" & vbCrLf & "Range Rover (38A) 108″" & vbCrLf & "Freelander"
             Case "B"
